@@ -107,7 +107,8 @@ Public Class PPortal_PatientList
                 codelen = codelen.ToString.PadRight(mobilelen, "X")
                 lblinfo = lblinfo.Replace("[971XXXXXXXXX]", codelen)
                 lblmobileInfo.InnerText = lblinfo
-                lblmobileInfo.Style.Remove("display")
+                ' Mono's Style.Remove leaves the rendered style as it was: display set anew shows it on either runtime.
+                lblmobileInfo.Style("display") = "inline"
             End If
         End If
     End Sub
