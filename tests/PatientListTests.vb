@@ -9,8 +9,7 @@ Public Class PatientListTests
         Dim user = PortalSite.User(), active = PortalSite.Patient("971500000001"), inactive = PortalSite.Patient("971500000002")
         PortalSite.Link(user, active, 1, 1)
         PortalSite.Link(user, inactive, 2, 0)
-        Dim site As New PortalSite
-        site.SignIn(user, PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        Dim site = SignedIn(user)
 
         Dim cards = Regex.Split(site.Html, "<div class=""ViewCard"">").Skip(1).Select(Function(c) Regex.Replace(c, "\s+", " ")).ToList()
         Assert.Equal(2, cards.Count)
@@ -101,8 +100,7 @@ Public Class PatientListTests
     Public Sub AddingTheValidatedPatient_LinksHimAndShowsTheSuccessDialog()
         Dim user = PortalSite.User(), linked = PortalSite.Patient("971500000006"), ptNo = PortalSite.Patient("971500000007")
         PortalSite.Link(user, linked, 1, 1)
-        Dim site As New PortalSite
-        site.SignIn(user, PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        Dim site = SignedIn(user)
         site.PostBack("btnValidatePatient", "txtPatientId", ptNo, "txtMobile", "971500000007")
         site.PostBack("btnAddToAccount")
 
@@ -117,8 +115,7 @@ Public Class PatientListTests
     Public Sub Adding_RefusesAnUnvalidatedOrLinkedPatient()
         Dim user = PortalSite.User(), ptNo = PortalSite.Patient("971500000008")
         PortalSite.Link(user, ptNo, 1, 0)
-        Dim site As New PortalSite
-        site.SignIn(user, PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        Dim site = SignedIn(user)
         site.PostBack("btnAddToAccount")
         Assert.Equal("Invalid Patient Id", site.Text("DivAddError"))
 
@@ -134,8 +131,7 @@ Public Class PatientListTests
     Public Sub DeactivatingThenActivating_ChangesTheLink()
         Dim user = PortalSite.User(), ptNo = PortalSite.Patient("971500000010")
         PortalSite.Link(user, ptNo, 3, 1)
-        Dim site As New PortalSite
-        site.SignIn(user, PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        Dim site = SignedIn(user)
         For Each c In {({"1", "0", "Inactive", "Deactivate Patient From Account"}), ({"0", "1", "Active", "Activate Patient To Account"})}
             site.PostBack("btnCancelPatient", "hidActiveStatus", c(0), "hidPtIdCA", ptNo, "hidPtName", "Mr. John Doe", "hidMemberID", "3")
             Assert.Equal(CShort(c(1)), PortalSite.Sql("SELECT ppn_active FROM portal_patient WHERE pun_code = @p0", user)(0)(0))
@@ -148,9 +144,7 @@ Public Class PatientListTests
     ' Job 5: a new patient registered under a new number and linked to the account.
     <Fact>
     Public Sub RegisteringANewPatient_CreatesAndLinksHim()
-        Dim user = PortalSite.User(), site As New PortalSite
-        Dim name = PortalSite.NewCode("Anna ")
-        site.SignIn(user, PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        Dim user = PortalSite.User(), name = PortalSite.NewCode("Anna "), site = SignedIn(user)
         site.PostBack("btnNewPatSave", NewPatient("txtPatientName", name))
 
         Dim rows = PortalSite.Sql("SELECT p.pt_no, ptc_title, ptc_gender, ptd_dob, ptc_mobile, ptc_email, ptc_phone, ptc_loadd1, ptc_loadd2, ptc_lopin, rg_code, nc_code, ppn_memberslno, ppn_active" &
@@ -164,8 +158,7 @@ Public Class PatientListTests
 
     <Fact>
     Public Sub RegisteringANewPatient_SaysWhichFieldIsMissingOrThatItFailed()
-        Dim user = PortalSite.User(), site As New PortalSite
-        site.SignIn(user, PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        Dim user = PortalSite.User(), site = SignedIn(user)
         For Each c In {({"cmbTitle", "0", "Please Select Title"}), ({"txtPatientName", " ", "Please Enter Name"}), ({"cmbGender", "0", "Please Select Gender"}),
                        ({"txtNewDob", "", "Please Enter Dob"}), ({"txtNewMobile", "", "Please Enter Mobile Number"}), ({"txtemail", "", "Please Enter Email"}),
                        ({"txtadd1", "", "Please Enter Address"}), ({"txtNewMobile", New String("9"c, 30), "Unable To Add New Patient"})}
@@ -179,8 +172,7 @@ Public Class PatientListTests
     ' Job 6: the list refreshed with the patients linked since it was shown.
     <Fact>
     Public Sub Refreshing_ShowsThePatientsLinkedSince()
-        Dim user = PortalSite.User(), ptNo = PortalSite.Patient("971500000011"), site As New PortalSite
-        site.SignIn(user, PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        Dim user = PortalSite.User(), ptNo = PortalSite.Patient("971500000011"), site = SignedIn(user)
         Assert.DoesNotContain("<div class=""ViewCard"">", site.Html)
         PortalSite.Link(user, ptNo, 1, 1)
         site.PostBack("btndummy")
@@ -194,8 +186,7 @@ Public Class PatientListTests
         PortalSite.Link(user, ptNo, 1, 1)
         PortalSite.Link(user, donor, 2, 1)
         PortalSite.Sql("INSERT INTO bb_donor (pt_no) VALUES (@p0)", donor)
-        Dim site As New PortalSite
-        site.SignIn(user, PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        Dim site = SignedIn(user)
         Dim buttons = Regex.Matches(site.Html, "<div id=""rptPatients_\w*divDonorReg\w*""[^>]*>").Cast(Of Match).ToList()
         Assert.Single(buttons)
         Assert.Equal({ptNo, "-1", "1", "RegisterDonor(this);"},
@@ -206,9 +197,10 @@ Public Class PatientListTests
         Assert.DoesNotContain("divDonorReg", site.Html)
     End Sub
 
-    Private Shared Function SignedIn() As PortalSite
+    ' The portal user (a new one when none is given) signed in at a hospital that allows registration and donors.
+    Private Shared Function SignedIn(Optional ByVal user As String = Nothing) As PortalSite
         Dim site As New PortalSite
-        site.SignIn(PortalSite.User(), PortalSite.Hospital(Registration, NoMobileHint, Donors))
+        site.SignIn(If(user, PortalSite.User()), PortalSite.Hospital(Registration, NoMobileHint, Donors))
         Return site
     End Function
 
