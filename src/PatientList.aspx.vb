@@ -248,6 +248,9 @@ Public Class PPortal_PatientList
                 divMessage.InnerText = ""
                 _genFun.RunScript(Me, "$('#DivInput').hide();$('#NewPatiAddDiv').hide();$('#DivValSucs').slideDown(400);", True)
                 btnAddToAccount.Focus()
+            Else
+                divMessage.InnerText = "Patient Not Found"
+                _genFun.RunScript(Me, "$('#divMessage').show()", True)
             End If
 
         Catch ex As Exception
@@ -328,6 +331,7 @@ Public Class PPortal_PatientList
                 _genFun.RunScript(Me, "  $('#BodyCover').hide();$('#AppDialog03').slideUp(500);", True)
             Else
                 DivErrorDelete.InnerText = "Error occured on Delete !"
+                _genFun.RunScript(Me, "  $('#DivErrorDelete').show();", True)
             End If
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl(), ex, "", "")
@@ -395,6 +399,11 @@ Public Class PPortal_PatientList
             Return False
         ElseIf txtNewDob.Value.Trim.Length = 0 Then
             divNewError.InnerText = "Please Enter Dob"
+            _genFun.RunScript(Me, "$('#divNewError').fadeIn('slow').delay(3000).fadeOut('slow');", True)
+            txtNewDob.Focus()
+            Return False
+        ElseIf _genFun.ConvertToDate(txtNewDob.Value.Trim, Nothing, "dd/MM/yyyy") = False Then
+            divNewError.InnerText = "Invalid Date of Birth"
             _genFun.RunScript(Me, "$('#divNewError').fadeIn('slow').delay(3000).fadeOut('slow');", True)
             txtNewDob.Focus()
             Return False

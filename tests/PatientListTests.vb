@@ -160,7 +160,7 @@ Public Class PatientListTests
     Public Sub RegisteringANewPatient_SaysWhichFieldIsMissingOrThatItFailed()
         Dim user = PortalSite.User(), site = SignedIn(user)
         For Each c In {({"cmbTitle", "0", "Please Select Title"}), ({"txtPatientName", " ", "Please Enter Name"}), ({"cmbGender", "0", "Please Select Gender"}),
-                       ({"txtNewDob", "", "Please Enter Dob"}), ({"txtNewMobile", "", "Please Enter Mobile Number"}), ({"txtemail", "", "Please Enter Email"}),
+                       ({"txtNewDob", "", "Please Enter Dob"}), ({"txtNewDob", "31/02/1990", "Invalid Date of Birth"}), ({"txtNewMobile", "", "Please Enter Mobile Number"}), ({"txtemail", "", "Please Enter Email"}),
                        ({"txtadd1", "", "Please Enter Address"}), ({"txtNewMobile", New String("9"c, 30), "Unable To Add New Patient"})}
             site.PostBack("btnNewPatSave", NewPatient(c(0), c(1)))
             Assert.Equal(c(2), site.Text("divNewError"))
