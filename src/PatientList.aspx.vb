@@ -91,21 +91,21 @@ Public Class PPortal_PatientList
         Else
             AddPatient.Visible = False
         End If
-        Dim _MobValidation, _vallMobDigits, defCode
+        Dim _MobValidation, _validMobDigits, defCode
         _MobValidation = ViewState("MobileNumberValidation")
-        _vallMobDigits = ViewState("ValiMobileDigits")
+        _validMobDigits = ViewState("ValiMobileDigits")
         defCode = ViewState("DefCountrycode")
         If Not IsNothing(_MobValidation) Then
             If _MobValidation = "Y" Then
                 Dim lblinfo As String
                 lblinfo = lblmobileInfo.InnerText
-                Dim codelen, mobilelen
+                Dim mobileExample, mobilelen
                 Dim codeDigits As Integer
-                codelen = defCode
-                codeDigits = codelen.ToString.Length()
-                mobilelen = _vallMobDigits + codeDigits
-                codelen = codelen.ToString.PadRight(mobilelen, "X")
-                lblinfo = lblinfo.Replace("[971XXXXXXXXX]", codelen)
+                mobileExample = defCode
+                codeDigits = mobileExample.ToString.Length()
+                mobilelen = _validMobDigits + codeDigits
+                mobileExample = mobileExample.ToString.PadRight(mobilelen, "X")
+                lblinfo = lblinfo.Replace("[971XXXXXXXXX]", mobileExample)
                 lblmobileInfo.InnerText = lblinfo
                 ' Mono's Style.Remove leaves the rendered style as it was: display set anew shows it on either runtime.
                 lblmobileInfo.Style("display") = "inline"
@@ -118,13 +118,13 @@ Public Class PPortal_PatientList
             HoCode = Session("HoCode")
             Dim dtSettings = New Cylaza.Mediware.CAS.Domain.PortalUserBLL().GetPortalSettings(HoCode)
             If Not IsNothing(dtSettings) AndAlso dtSettings.Rows.Count > 0 Then
-                Dim _historyRecords = dtSettings.Select()
-                ViewState("_DistributedDB") = _historyRecords(0)("PSC_DISTRIBUTED")
-                ViewState("NewReg") = _historyRecords(0)("PSC_ALLOWREGISTRATION")
-                ViewState("MobileNumberValidation") = _historyRecords(0)("PSC_ENABLEMOBILEVALIDATION")
-                ViewState("ValiMobileDigits") = _historyRecords(0)("PSN_VALIDMOBILEDIGITS")
-                ViewState("DefCountrycode") = _historyRecords(0)("PSC_DEFCOUNTRYCODE")
-                ViewState("DonorAllowed") = _historyRecords(0)("PSC_ENABLEBBDONAR")
+                Dim _settingsRows = dtSettings.Select()
+                ViewState("_DistributedDB") = _settingsRows(0)("PSC_DISTRIBUTED")
+                ViewState("NewReg") = _settingsRows(0)("PSC_ALLOWREGISTRATION")
+                ViewState("MobileNumberValidation") = _settingsRows(0)("PSC_ENABLEMOBILEVALIDATION")
+                ViewState("ValiMobileDigits") = _settingsRows(0)("PSN_VALIDMOBILEDIGITS")
+                ViewState("DefCountrycode") = _settingsRows(0)("PSC_DEFCOUNTRYCODE")
+                ViewState("DonorAllowed") = _settingsRows(0)("PSC_ENABLEBBDONAR")
             End If
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl(), ex, "", "")
@@ -429,26 +429,26 @@ Public Class PPortal_PatientList
 
     Private Sub LoadPatientData(ByVal PunCode As String)
         Try
-            Dim _VPortalUserDTO As DataTable = New Cylaza.Mediware.CAS.Domain.PortalUserBLL().UserDetails(PunCode)
+            Dim _userDetails As DataTable = New Cylaza.Mediware.CAS.Domain.PortalUserBLL().UserDetails(PunCode)
             Dim _Province As String = ""
-            If Not IsNothing(_VPortalUserDTO) AndAlso _VPortalUserDTO.Rows.Count > 0 Then
-                If Not IsDBNull(_VPortalUserDTO.Rows(0)("PUC_DISPLAYNAME")) Then
-                    txtPatientName.Value = _VPortalUserDTO.Rows(0)("PUC_DISPLAYNAME").ToString()
+            If Not IsNothing(_userDetails) AndAlso _userDetails.Rows.Count > 0 Then
+                If Not IsDBNull(_userDetails.Rows(0)("PUC_DISPLAYNAME")) Then
+                    txtPatientName.Value = _userDetails.Rows(0)("PUC_DISPLAYNAME").ToString()
                 Else
                     txtPatientName.Value = ""
                 End If
-                If Not IsDBNull(_VPortalUserDTO.Rows(0)("PUC_MOBILE")) Then
-                    txtNewMobile.Value = _VPortalUserDTO.Rows(0)("PUC_MOBILE").ToString()
+                If Not IsDBNull(_userDetails.Rows(0)("PUC_MOBILE")) Then
+                    txtNewMobile.Value = _userDetails.Rows(0)("PUC_MOBILE").ToString()
                 Else
                     txtNewMobile.Value = ""
                 End If
-                If Not IsDBNull(_VPortalUserDTO.Rows(0)("PUC_EMAIL")) Then
-                    txtemail.Value = _VPortalUserDTO.Rows(0)("PUC_EMAIL").ToString()
+                If Not IsDBNull(_userDetails.Rows(0)("PUC_EMAIL")) Then
+                    txtemail.Value = _userDetails.Rows(0)("PUC_EMAIL").ToString()
                 Else
                     txtemail.Value = ""
                 End If
-                If Not IsDBNull(_VPortalUserDTO.Rows(0)("PUC_FAMILYNAME")) Then
-                    txtadd1.Value = _VPortalUserDTO.Rows(0)("PUC_FAMILYNAME").ToString()
+                If Not IsDBNull(_userDetails.Rows(0)("PUC_FAMILYNAME")) Then
+                    txtadd1.Value = _userDetails.Rows(0)("PUC_FAMILYNAME").ToString()
                 Else
                     txtadd1.Value = ""
                 End If
