@@ -66,8 +66,7 @@ Public Class PPortal_PatientList
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Dim _sessionFun As New GenFunction
-        _sessionFun.CheckPotalSession()
+        _genFun.CheckPotalSession()
         LoadSettings()
         If Not IsPostBack Then
             FillPatient()
@@ -182,7 +181,6 @@ Public Class PPortal_PatientList
 
     Protected Sub btnValidatePatient_ServerClick(sender As Object, e As System.EventArgs) Handles btnValidatePatient.ServerClick
         Try
-            Dim _PortalUsrBll As New Cylaza.Mediware.CAS.Domain.PortalUserBLL
             Dim dt As New DataTable
             Dim _DOB As DateTime
             Dim AddressStr As String = ""
@@ -365,7 +363,6 @@ Public Class PPortal_PatientList
                 .Nationality = If(cmbNationality.Value = "0", "", cmbNationality.Value)
                 .PunSlno = Session("PortalUserCode")
             End With
-            Dim _PortalUsrBll As New Cylaza.Mediware.CAS.Domain.PortalUserBLL
             Dim _res = _PortalUsrBll.AddNewPatientToAccount(patNew)
             If TypeOf (_res) Is Boolean Then
                 If Not _res Then
@@ -430,7 +427,6 @@ Public Class PPortal_PatientList
     Private Sub LoadPatientData(ByVal PunCode As String)
         Try
             Dim _userDetails As DataTable = New Cylaza.Mediware.CAS.Domain.PortalUserBLL().UserDetails(PunCode)
-            Dim _Province As String = ""
             If Not IsNothing(_userDetails) AndAlso _userDetails.Rows.Count > 0 Then
                 If Not IsDBNull(_userDetails.Rows(0)("PUC_DISPLAYNAME")) Then
                     txtPatientName.Value = _userDetails.Rows(0)("PUC_DISPLAYNAME").ToString()
@@ -454,8 +450,7 @@ Public Class PPortal_PatientList
                 End If
             End If
         Catch ex As Exception
-            Dim _logFun As New GenFunction
-            _logFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl(), ex, "", "")
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl(), ex, "", "")
         End Try
     End Sub
 
