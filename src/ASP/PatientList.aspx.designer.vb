@@ -127,11 +127,11 @@ Namespace ASP
                 "                                </div>   " & vbCrLf &
                 "                                 <div class=""ItemValue"" style=""float:right"">" & vbCrLf &
                 "                                    ")
-            AddHandler ctrl.DataBinding, AddressOf Me.__DataBind__control5
+            AddHandler ctrl.DataBinding, AddressOf Me.__DataBinding__control5
             Return ctrl
         End Function
 
-        Public Sub __DataBind__control5(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Sub __DataBinding__control5(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim Container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
             target.SetDataBoundString(0, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(Container.DataItem("PT_NO"), System.Globalization.CultureInfo.CurrentCulture)))
