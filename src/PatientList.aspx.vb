@@ -84,7 +84,7 @@ Public Class PPortal_PatientList
         Else
             NewPatiAddDiv.Style.Add("display", "none")
         End If
-        nPtCount = New Cylaza.Mediware.CAS.Domain.PortalUserBLL().GetLinkedPatients(Session("PortalUserCode").ToString().Trim).Rows.Count
+        nPtCount = _PortalUsrBll.GetLinkedPatients(Session("PortalUserCode").ToString().Trim).Rows.Count
         If nPtCount = 0 Then
             AddPatient.Visible = True
         Else
@@ -115,7 +115,7 @@ Public Class PPortal_PatientList
         Try
             Dim HoCode = ""
             HoCode = Session("HoCode")
-            Dim dtSettings = New Cylaza.Mediware.CAS.Domain.PortalUserBLL().GetPortalSettings(HoCode)
+            Dim dtSettings = _PortalUsrBll.GetPortalSettings(HoCode)
             If Not IsNothing(dtSettings) AndAlso dtSettings.Rows.Count > 0 Then
                 Dim _settingsRows = dtSettings.Select()
                 ViewState("_DistributedDB") = _settingsRows(0)("PSC_DISTRIBUTED")
@@ -426,7 +426,7 @@ Public Class PPortal_PatientList
 
     Private Sub LoadPatientData(ByVal PunCode As String)
         Try
-            Dim _userDetails As DataTable = New Cylaza.Mediware.CAS.Domain.PortalUserBLL().UserDetails(PunCode)
+            Dim _userDetails As DataTable = _PortalUsrBll.UserDetails(PunCode)
             If Not IsNothing(_userDetails) AndAlso _userDetails.Rows.Count > 0 Then
                 If Not IsDBNull(_userDetails.Rows(0)("PUC_DISPLAYNAME")) Then
                     txtPatientName.Value = _userDetails.Rows(0)("PUC_DISPLAYNAME").ToString()
